@@ -1,0 +1,612 @@
+Option Strict Off
+Option Explicit On
+Imports VB = Microsoft.VisualBasic
+Imports System.Drawing
+Imports System.Drawing.Color
+Imports System.IO.Ports
+
+Partial Friend Class frmHome
+    Inherits System.Windows.Forms.Form
+
+    ''' <summary>
+    ''' Sets the form up on load. It resets sga, fills the 24 action lists (press, hold and release
+    ''' for buttons 1 to 8), sets the connection colours and checks for a serial port. When
+    ''' ValidatePort returns False, the message box is shown and End stops the process at once. The
+    ''' form then never appears and FormClosed does not run.
+    ''' </summary>
+    Private Sub frmHome_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
+        Dim drvLoop As Integer
+        ' Only the major and minor parts of the assembly version reach the title. The build-date
+        ' part is literal text and does not change on a rebuild.
+        Me.Text = "Sydera SDN Keypad Configuration - Version " & My.Application.Info.Version.Major & "." & My.Application.Info.Version.Minor & "    Build Date 01/15/19"
+
+        ' Covers indexes 0 through 24, which is 25 slots in all. sga needs an upper bound of at
+        ' least 24, or this loop throws on its last pass.
+        For drvLoop = 0 To 24
+            sga(drvLoop) = 255
+        Next
+
+        ' Index 0 of every list is a caption, not an action, and SelectedIndex 0 below shows it as
+        ' the starting choice. Actions start at index 1. For example, Up is 1, Stop is 3 and Set
+        ' IP # is 18.
+        cbOP1.Items.Add("On Press")
+        cbOP1.Items.Add("Up")
+        cbOP1.Items.Add("Down")
+        cbOP1.Items.Add("Stop")
+        cbOP1.Items.Add("Go to IP #")
+        cbOP1.Items.Add("Next IP Up")
+        cbOP1.Items.Add("Next IP Down")
+        cbOP1.Items.Add("Go to Pulse #")
+        cbOP1.Items.Add("Jog Up X 10 ms")
+        cbOP1.Items.Add("Jog Down X 10 ms")
+        cbOP1.Items.Add("Jog Up Pulse")
+        cbOP1.Items.Add("Jog Down Pulse")
+        cbOP1.Items.Add("Go to %")
+        cbOP1.Items.Add("Lock @ Current")
+        cbOP1.Items.Add("Lock @ Up")
+        cbOP1.Items.Add("Lock @ Down")
+        cbOP1.Items.Add("Lock @ IP #")
+        cbOP1.Items.Add("Unlock")
+        cbOP1.Items.Add("Set IP #")
+        ' Group sits at index 19 only in the press lists of buttons 1 to 5, which pushes Command
+        ' #1 to index 20 there. The hold and release lists, and the press lists of buttons 6 to 8,
+        ' have no Group, so index 19 in those lists is the Command entry.
+        cbOP1.Items.Add("Group")
+        cbOP1.Items.Add("Command #1")
+
+        ' Must follow the Add calls. Setting SelectedIndex 0 on an empty ComboBox throws
+        ' ArgumentOutOfRangeException.
+        cbOP1.SelectedIndex = 0
+        ' Entries 1 to 18 match the press list, so an action has the same index across press, hold
+        ' and release. Reordering lines in one list shifts that action's index in that list only,
+        ' and the three lists then disagree.
+        cbOH1.Items.Add("On Hold")
+        cbOH1.Items.Add("Up")
+        cbOH1.Items.Add("Down")
+        cbOH1.Items.Add("Stop")
+        cbOH1.Items.Add("Go to IP #")
+        cbOH1.Items.Add("Next IP Up")
+        cbOH1.Items.Add("Next IP Down")
+        cbOH1.Items.Add("Go to Pulse #")
+        cbOH1.Items.Add("Jog Up X 10 ms")
+        cbOH1.Items.Add("Jog Down X 10 ms")
+        cbOH1.Items.Add("Jog Up Pulse")
+        cbOH1.Items.Add("Jog Down Pulse")
+        cbOH1.Items.Add("Go to %")
+        cbOH1.Items.Add("Lock @ Current")
+        cbOH1.Items.Add("Lock @ Up")
+        cbOH1.Items.Add("Lock @ Down")
+        cbOH1.Items.Add("Lock @ IP #")
+        cbOH1.Items.Add("Unlock")
+        cbOH1.Items.Add("Set IP #")
+        ' Command #2 is index 19, the last entry, because the hold list has no Group.
+        cbOH1.Items.Add("Command #2")
+        cbOH1.SelectedIndex = 0
+        cbOR1.Items.Add("On Release")
+        cbOR1.Items.Add("Up")
+        cbOR1.Items.Add("Down")
+        cbOR1.Items.Add("Stop")
+        cbOR1.Items.Add("Go to IP #")
+        cbOR1.Items.Add("Next IP Up")
+        cbOR1.Items.Add("Next IP Down")
+        cbOR1.Items.Add("Go to Pulse #")
+        cbOR1.Items.Add("Jog Up X 10 ms")
+        cbOR1.Items.Add("Jog Down X 10 ms")
+        cbOR1.Items.Add("Jog Up Pulse")
+        cbOR1.Items.Add("Jog Down Pulse")
+        cbOR1.Items.Add("Go to %")
+        cbOR1.Items.Add("Lock @ Current")
+        cbOR1.Items.Add("Lock @ Up")
+        cbOR1.Items.Add("Lock @ Down")
+        cbOR1.Items.Add("Lock @ IP #")
+        cbOR1.Items.Add("Unlock")
+        cbOR1.Items.Add("Set IP #")
+        ' Command #3 is index 19, as in the hold list.
+        cbOR1.Items.Add("Command #3")
+        cbOR1.SelectedIndex = 0
+
+        'Group 1
+        cbOP2.Items.Add("On Press")
+        cbOP2.Items.Add("Up")
+        cbOP2.Items.Add("Down")
+        cbOP2.Items.Add("Stop")
+        cbOP2.Items.Add("Go to IP #")
+        cbOP2.Items.Add("Next IP Up")
+        cbOP2.Items.Add("Next IP Down")
+        cbOP2.Items.Add("Go to Pulse #")
+        cbOP2.Items.Add("Jog Up X 10 ms")
+        cbOP2.Items.Add("Jog Down X 10 ms")
+        cbOP2.Items.Add("Jog Up Pulse")
+        cbOP2.Items.Add("Jog Down Pulse")
+        cbOP2.Items.Add("Go to %")
+        cbOP2.Items.Add("Lock @ Current")
+        cbOP2.Items.Add("Lock @ Up")
+        cbOP2.Items.Add("Lock @ Down")
+        cbOP2.Items.Add("Lock @ IP #")
+        cbOP2.Items.Add("Unlock")
+        cbOP2.Items.Add("Set IP #")
+        ' Same layout as button 1: 21 entries, with Group at 19 and Command #1 at 20.
+        cbOP2.Items.Add("Group")
+        cbOP2.Items.Add("Command #1")
+        cbOP2.SelectedIndex = 0
+        cbOH2.Items.Add("On Hold")
+        cbOH2.Items.Add("Up")
+        cbOH2.Items.Add("Down")
+        cbOH2.Items.Add("Stop")
+        cbOH2.Items.Add("Go to IP #")
+        cbOH2.Items.Add("Next IP Up")
+        cbOH2.Items.Add("Next IP Down")
+        cbOH2.Items.Add("Go to Pulse #")
+        cbOH2.Items.Add("Jog Up X 10 ms")
+        cbOH2.Items.Add("Jog Down X 10 ms")
+        cbOH2.Items.Add("Jog Up Pulse")
+        cbOH2.Items.Add("Jog Down Pulse")
+        cbOH2.Items.Add("Go to %")
+        cbOH2.Items.Add("Lock @ Current")
+        cbOH2.Items.Add("Lock @ Up")
+        cbOH2.Items.Add("Lock @ Down")
+        cbOH2.Items.Add("Lock @ IP #")
+        cbOH2.Items.Add("Unlock")
+        cbOH2.Items.Add("Set IP #")
+        cbOH2.Items.Add("Command #2")
+        cbOH2.SelectedIndex = 0
+        cbOR2.Items.Add("On Release")
+        cbOR2.Items.Add("Up")
+        cbOR2.Items.Add("Down")
+        cbOR2.Items.Add("Stop")
+        cbOR2.Items.Add("Go to IP #")
+        cbOR2.Items.Add("Next IP Up")
+        cbOR2.Items.Add("Next IP Down")
+        cbOR2.Items.Add("Go to Pulse #")
+        cbOR2.Items.Add("Jog Up X 10 ms")
+        cbOR2.Items.Add("Jog Down X 10 ms")
+        cbOR2.Items.Add("Jog Up Pulse")
+        cbOR2.Items.Add("Jog Down Pulse")
+        cbOR2.Items.Add("Go to %")
+        cbOR2.Items.Add("Lock @ Current")
+        cbOR2.Items.Add("Lock @ Up")
+        cbOR2.Items.Add("Lock @ Down")
+        cbOR2.Items.Add("Lock @ IP #")
+        cbOR2.Items.Add("Unlock")
+        cbOR2.Items.Add("Set IP #")
+        cbOR2.Items.Add("Command #3")
+        cbOR2.SelectedIndex = 0
+        'Group 2
+        cbOP3.Items.Add("On Press")
+        cbOP3.Items.Add("Up")
+        cbOP3.Items.Add("Down")
+        cbOP3.Items.Add("Stop")
+        cbOP3.Items.Add("Go to IP #")
+        cbOP3.Items.Add("Next IP Up")
+        cbOP3.Items.Add("Next IP Down")
+        cbOP3.Items.Add("Go to Pulse #")
+        cbOP3.Items.Add("Jog Up X 10 ms")
+        cbOP3.Items.Add("Jog Down X 10 ms")
+        cbOP3.Items.Add("Jog Up Pulse")
+        cbOP3.Items.Add("Jog Down Pulse")
+        cbOP3.Items.Add("Go to %")
+        cbOP3.Items.Add("Lock @ Current")
+        cbOP3.Items.Add("Lock @ Up")
+        cbOP3.Items.Add("Lock @ Down")
+        cbOP3.Items.Add("Lock @ IP #")
+        cbOP3.Items.Add("Unlock")
+        cbOP3.Items.Add("Set IP #")
+        cbOP3.Items.Add("Group")
+        cbOP3.Items.Add("Command #1")
+        cbOP3.SelectedIndex = 0
+        cbOH3.Items.Add("On Hold")
+        cbOH3.Items.Add("Up")
+        cbOH3.Items.Add("Down")
+        cbOH3.Items.Add("Stop")
+        cbOH3.Items.Add("Go to IP #")
+        cbOH3.Items.Add("Next IP Up")
+        cbOH3.Items.Add("Next IP Down")
+        cbOH3.Items.Add("Go to Pulse #")
+        cbOH3.Items.Add("Jog Up X 10 ms")
+        cbOH3.Items.Add("Jog Down X 10 ms")
+        cbOH3.Items.Add("Jog Up Pulse")
+        cbOH3.Items.Add("Jog Down Pulse")
+        cbOH3.Items.Add("Go to %")
+        cbOH3.Items.Add("Lock @ Current")
+        cbOH3.Items.Add("Lock @ Up")
+        cbOH3.Items.Add("Lock @ Down")
+        cbOH3.Items.Add("Lock @ IP #")
+        cbOH3.Items.Add("Unlock")
+        cbOH3.Items.Add("Set IP #")
+        cbOH3.Items.Add("Command #2")
+        cbOH3.SelectedIndex = 0
+        cbOR3.Items.Add("On Release")
+        cbOR3.Items.Add("Up")
+        cbOR3.Items.Add("Down")
+        cbOR3.Items.Add("Stop")
+        cbOR3.Items.Add("Go to IP #")
+        cbOR3.Items.Add("Next IP Up")
+        cbOR3.Items.Add("Next IP Down")
+        cbOR3.Items.Add("Go to Pulse #")
+        cbOR3.Items.Add("Jog Up X 10 ms")
+        cbOR3.Items.Add("Jog Down X 10 ms")
+        cbOR3.Items.Add("Jog Up Pulse")
+        cbOR3.Items.Add("Jog Down Pulse")
+        cbOR3.Items.Add("Go to %")
+        cbOR3.Items.Add("Lock @ Current")
+        cbOR3.Items.Add("Lock @ Up")
+        cbOR3.Items.Add("Lock @ Down")
+        cbOR3.Items.Add("Lock @ IP #")
+        cbOR3.Items.Add("Unlock")
+        cbOR3.Items.Add("Set IP #")
+        cbOR3.Items.Add("Command #3")
+        cbOR3.SelectedIndex = 0
+
+        'Group 3
+        cbOP4.Items.Add("On Press")
+        cbOP4.Items.Add("Up")
+        cbOP4.Items.Add("Down")
+        cbOP4.Items.Add("Stop")
+        cbOP4.Items.Add("Go to IP #")
+        cbOP4.Items.Add("Next IP Up")
+        cbOP4.Items.Add("Next IP Down")
+        cbOP4.Items.Add("Go to Pulse #")
+        cbOP4.Items.Add("Jog Up X 10 ms")
+        cbOP4.Items.Add("Jog Down X 10 ms")
+        cbOP4.Items.Add("Jog Up Pulse")
+        cbOP4.Items.Add("Jog Down Pulse")
+        cbOP4.Items.Add("Go to %")
+        cbOP4.Items.Add("Lock @ Current")
+        cbOP4.Items.Add("Lock @ Up")
+        cbOP4.Items.Add("Lock @ Down")
+        cbOP4.Items.Add("Lock @ IP #")
+        cbOP4.Items.Add("Unlock")
+        cbOP4.Items.Add("Set IP #")
+        cbOP4.Items.Add("Group")
+        cbOP4.Items.Add("Command #1")
+        cbOP4.SelectedIndex = 0
+        cbOH4.Items.Add("On Hold")
+        cbOH4.Items.Add("Up")
+        cbOH4.Items.Add("Down")
+        cbOH4.Items.Add("Stop")
+        cbOH4.Items.Add("Go to IP #")
+        cbOH4.Items.Add("Next IP Up")
+        cbOH4.Items.Add("Next IP Down")
+        cbOH4.Items.Add("Go to Pulse #")
+        cbOH4.Items.Add("Jog Up X 10 ms")
+        cbOH4.Items.Add("Jog Down X 10 ms")
+        cbOH4.Items.Add("Jog Up Pulse")
+        cbOH4.Items.Add("Jog Down Pulse")
+        cbOH4.Items.Add("Go to %")
+        cbOH4.Items.Add("Lock @ Current")
+        cbOH4.Items.Add("Lock @ Up")
+        cbOH4.Items.Add("Lock @ Down")
+        cbOH4.Items.Add("Lock @ IP #")
+        cbOH4.Items.Add("Unlock")
+        cbOH4.Items.Add("Set IP #")
+        cbOH4.Items.Add("Command #2")
+        cbOH4.SelectedIndex = 0
+        cbOR4.Items.Add("On Release")
+        cbOR4.Items.Add("Up")
+        cbOR4.Items.Add("Down")
+        cbOR4.Items.Add("Stop")
+        cbOR4.Items.Add("Go to IP #")
+        cbOR4.Items.Add("Next IP Up")
+        cbOR4.Items.Add("Next IP Down")
+        cbOR4.Items.Add("Go to Pulse #")
+        cbOR4.Items.Add("Jog Up X 10 ms")
+        cbOR4.Items.Add("Jog Down X 10 ms")
+        cbOR4.Items.Add("Jog Up Pulse")
+        cbOR4.Items.Add("Jog Down Pulse")
+        cbOR4.Items.Add("Go to %")
+        cbOR4.Items.Add("Lock @ Current")
+        cbOR4.Items.Add("Lock @ Up")
+        cbOR4.Items.Add("Lock @ Down")
+        cbOR4.Items.Add("Lock @ IP #")
+        cbOR4.Items.Add("Unlock")
+        cbOR4.Items.Add("Set IP #")
+        cbOR4.Items.Add("Command #3")
+        cbOR4.SelectedIndex = 0
+
+        'Group 4
+        cbOP5.Items.Add("On Press")
+        cbOP5.Items.Add("Up")
+        cbOP5.Items.Add("Down")
+        cbOP5.Items.Add("Stop")
+        cbOP5.Items.Add("Go to IP #")
+        cbOP5.Items.Add("Next IP Up")
+        cbOP5.Items.Add("Next IP Down")
+        cbOP5.Items.Add("Go to Pulse #")
+        cbOP5.Items.Add("Jog Up X 10 ms")
+        cbOP5.Items.Add("Jog Down X 10 ms")
+        cbOP5.Items.Add("Jog Up Pulse")
+        cbOP5.Items.Add("Jog Down Pulse")
+        cbOP5.Items.Add("Go to %")
+        cbOP5.Items.Add("Lock @ Current")
+        cbOP5.Items.Add("Lock @ Up")
+        cbOP5.Items.Add("Lock @ Down")
+        cbOP5.Items.Add("Lock @ IP #")
+        cbOP5.Items.Add("Unlock")
+        cbOP5.Items.Add("Set IP #")
+        cbOP5.Items.Add("Group")
+        cbOP5.Items.Add("Command #1")
+        cbOP5.SelectedIndex = 0
+        cbOH5.Items.Add("On Hold")
+        cbOH5.Items.Add("Up")
+        cbOH5.Items.Add("Down")
+        cbOH5.Items.Add("Stop")
+        cbOH5.Items.Add("Go to IP #")
+        cbOH5.Items.Add("Next IP Up")
+        cbOH5.Items.Add("Next IP Down")
+        cbOH5.Items.Add("Go to Pulse #")
+        cbOH5.Items.Add("Jog Up X 10 ms")
+        cbOH5.Items.Add("Jog Down X 10 ms")
+        cbOH5.Items.Add("Jog Up Pulse")
+        cbOH5.Items.Add("Jog Down Pulse")
+        cbOH5.Items.Add("Go to %")
+        cbOH5.Items.Add("Lock @ Current")
+        cbOH5.Items.Add("Lock @ Up")
+        cbOH5.Items.Add("Lock @ Down")
+        cbOH5.Items.Add("Lock @ IP #")
+        cbOH5.Items.Add("Unlock")
+        cbOH5.Items.Add("Set IP #")
+        cbOH5.Items.Add("Command #2")
+        cbOH5.SelectedIndex = 0
+        cbOR5.Items.Add("On Release")
+        cbOR5.Items.Add("Up")
+        cbOR5.Items.Add("Down")
+        cbOR5.Items.Add("Stop")
+        cbOR5.Items.Add("Go to IP #")
+        cbOR5.Items.Add("Next IP Up")
+        cbOR5.Items.Add("Next IP Down")
+        cbOR5.Items.Add("Go to Pulse #")
+        cbOR5.Items.Add("Jog Up X 10 ms")
+        cbOR5.Items.Add("Jog Down X 10 ms")
+        cbOR5.Items.Add("Jog Up Pulse")
+        cbOR5.Items.Add("Jog Down Pulse")
+        cbOR5.Items.Add("Go to %")
+        cbOR5.Items.Add("Lock @ Current")
+        cbOR5.Items.Add("Lock @ Up")
+        cbOR5.Items.Add("Lock @ Down")
+        cbOR5.Items.Add("Lock @ IP #")
+        cbOR5.Items.Add("Unlock")
+        cbOR5.Items.Add("Set IP #")
+        cbOR5.Items.Add("Command #3")
+        cbOR5.SelectedIndex = 0
+
+        'Group 5
+        cbOP6.Items.Add("On Press")
+        cbOP6.Items.Add("Up")
+        cbOP6.Items.Add("Down")
+        cbOP6.Items.Add("Stop")
+        cbOP6.Items.Add("Go to IP #")
+        cbOP6.Items.Add("Next IP Up")
+        cbOP6.Items.Add("Next IP Down")
+        cbOP6.Items.Add("Go to Pulse #")
+        cbOP6.Items.Add("Jog Up X 10 ms")
+        cbOP6.Items.Add("Jog Down X 10 ms")
+        cbOP6.Items.Add("Jog Up Pulse")
+        cbOP6.Items.Add("Jog Down Pulse")
+        cbOP6.Items.Add("Go to %")
+        cbOP6.Items.Add("Lock @ Current")
+        cbOP6.Items.Add("Lock @ Up")
+        cbOP6.Items.Add("Lock @ Down")
+        cbOP6.Items.Add("Lock @ IP #")
+        cbOP6.Items.Add("Unlock")
+        cbOP6.Items.Add("Set IP #")
+        ' Buttons 6 to 8 have no Group entry. This list has 20 entries and Command #1 is index 19,
+        ' the same index that means Group on buttons 1 to 5.
+        cbOP6.Items.Add("Command #1")
+        cbOP6.SelectedIndex = 0
+        cbOH6.Items.Add("On Hold")
+        cbOH6.Items.Add("Up")
+        cbOH6.Items.Add("Down")
+        cbOH6.Items.Add("Stop")
+        cbOH6.Items.Add("Go to IP #")
+        cbOH6.Items.Add("Next IP Up")
+        cbOH6.Items.Add("Next IP Down")
+        cbOH6.Items.Add("Go to Pulse #")
+        cbOH6.Items.Add("Jog Up X 10 ms")
+        cbOH6.Items.Add("Jog Down X 10 ms")
+        cbOH6.Items.Add("Jog Up Pulse")
+        cbOH6.Items.Add("Jog Down Pulse")
+        cbOH6.Items.Add("Go to %")
+        cbOH6.Items.Add("Lock @ Current")
+        cbOH6.Items.Add("Lock @ Up")
+        cbOH6.Items.Add("Lock @ Down")
+        cbOH6.Items.Add("Lock @ IP #")
+        cbOH6.Items.Add("Unlock")
+        cbOH6.Items.Add("Set IP #")
+        cbOH6.Items.Add("Command #2")
+        cbOH6.SelectedIndex = 0
+        cbOR6.Items.Add("On Release")
+        cbOR6.Items.Add("Up")
+        cbOR6.Items.Add("Down")
+        cbOR6.Items.Add("Stop")
+        cbOR6.Items.Add("Go to IP #")
+        cbOR6.Items.Add("Next IP Up")
+        cbOR6.Items.Add("Next IP Down")
+        cbOR6.Items.Add("Go to Pulse #")
+        cbOR6.Items.Add("Jog Up X 10 ms")
+        cbOR6.Items.Add("Jog Down X 10 ms")
+        cbOR6.Items.Add("Jog Up Pulse")
+        cbOR6.Items.Add("Jog Down Pulse")
+        cbOR6.Items.Add("Go to %")
+        cbOR6.Items.Add("Lock @ Current")
+        cbOR6.Items.Add("Lock @ Up")
+        cbOR6.Items.Add("Lock @ Down")
+        cbOR6.Items.Add("Lock @ IP #")
+        cbOR6.Items.Add("Unlock")
+        cbOR6.Items.Add("Set IP #")
+        cbOR6.Items.Add("Command #3")
+        cbOR6.SelectedIndex = 0
+
+        'Group 6
+        cbOP7.Items.Add("On Press")
+        ' Like button 6, this list has no Group, so Command #1 is index 19.
+        cbOP7.Items.Add("Up")
+        cbOP7.Items.Add("Down")
+        cbOP7.Items.Add("Stop")
+        cbOP7.Items.Add("Go to IP #")
+        cbOP7.Items.Add("Next IP Up")
+        cbOP7.Items.Add("Next IP Down")
+        cbOP7.Items.Add("Go to Pulse #")
+        cbOP7.Items.Add("Jog Up X 10 ms")
+        cbOP7.Items.Add("Jog Down X 10 ms")
+        cbOP7.Items.Add("Jog Up Pulse")
+        cbOP7.Items.Add("Jog Down Pulse")
+        cbOP7.Items.Add("Go to %")
+        cbOP7.Items.Add("Lock @ Current")
+        cbOP7.Items.Add("Lock @ Up")
+        cbOP7.Items.Add("Lock @ Down")
+        cbOP7.Items.Add("Lock @ IP #")
+        cbOP7.Items.Add("Unlock")
+        cbOP7.Items.Add("Set IP #")
+        cbOP7.Items.Add("Command #1")
+        cbOP7.SelectedIndex = 0
+        cbOH7.Items.Add("On Hold")
+        cbOH7.Items.Add("Up")
+        cbOH7.Items.Add("Down")
+        cbOH7.Items.Add("Stop")
+        cbOH7.Items.Add("Go to IP #")
+        cbOH7.Items.Add("Next IP Up")
+        cbOH7.Items.Add("Next IP Down")
+        cbOH7.Items.Add("Go to Pulse #")
+        cbOH7.Items.Add("Jog Up X 10 ms")
+        cbOH7.Items.Add("Jog Down X 10 ms")
+        cbOH7.Items.Add("Jog Up Pulse")
+        cbOH7.Items.Add("Jog Down Pulse")
+        cbOH7.Items.Add("Go to %")
+        cbOH7.Items.Add("Lock @ Current")
+        cbOH7.Items.Add("Lock @ Up")
+        cbOH7.Items.Add("Lock @ Down")
+        cbOH7.Items.Add("Lock @ IP #")
+        cbOH7.Items.Add("Unlock")
+        cbOH7.Items.Add("Set IP #")
+        cbOH7.Items.Add("Command #2")
+        cbOH7.SelectedIndex = 0
+        cbOR7.Items.Add("On Release")
+        cbOR7.Items.Add("Up")
+        cbOR7.Items.Add("Down")
+        cbOR7.Items.Add("Stop")
+        cbOR7.Items.Add("Go to IP #")
+        cbOR7.Items.Add("Next IP Up")
+        cbOR7.Items.Add("Next IP Down")
+        cbOR7.Items.Add("Go to Pulse #")
+        cbOR7.Items.Add("Jog Up X 10 ms")
+        cbOR7.Items.Add("Jog Down X 10 ms")
+        cbOR7.Items.Add("Jog Up Pulse")
+        cbOR7.Items.Add("Jog Down Pulse")
+        cbOR7.Items.Add("Go to %")
+        cbOR7.Items.Add("Lock @ Current")
+        cbOR7.Items.Add("Lock @ Up")
+        cbOR7.Items.Add("Lock @ Down")
+        cbOR7.Items.Add("Lock @ IP #")
+        cbOR7.Items.Add("Unlock")
+        cbOR7.Items.Add("Set IP #")
+        cbOR7.Items.Add("Command #3")
+        cbOR7.SelectedIndex = 0
+
+        'Group 7
+        cbOP8.Items.Add("On Press")
+        ' Like buttons 6 and 7, this list has no Group, so Command #1 is index 19.
+        cbOP8.Items.Add("Up")
+        cbOP8.Items.Add("Down")
+        cbOP8.Items.Add("Stop")
+        cbOP8.Items.Add("Go to IP #")
+        cbOP8.Items.Add("Next IP Up")
+        cbOP8.Items.Add("Next IP Down")
+        cbOP8.Items.Add("Go to Pulse #")
+        cbOP8.Items.Add("Jog Up X 10 ms")
+        cbOP8.Items.Add("Jog Down X 10 ms")
+        cbOP8.Items.Add("Jog Up Pulse")
+        cbOP8.Items.Add("Jog Down Pulse")
+        cbOP8.Items.Add("Go to %")
+        cbOP8.Items.Add("Lock @ Current")
+        cbOP8.Items.Add("Lock @ Up")
+        cbOP8.Items.Add("Lock @ Down")
+        cbOP8.Items.Add("Lock @ IP #")
+        cbOP8.Items.Add("Unlock")
+        cbOP8.Items.Add("Set IP #")
+        cbOP8.Items.Add("Command #1")
+        cbOP8.SelectedIndex = 0
+        cbOH8.Items.Add("On Hold")
+        cbOH8.Items.Add("Up")
+        cbOH8.Items.Add("Down")
+        cbOH8.Items.Add("Stop")
+        cbOH8.Items.Add("Go to IP #")
+        cbOH8.Items.Add("Next IP Up")
+        cbOH8.Items.Add("Next IP Down")
+        cbOH8.Items.Add("Go to Pulse #")
+        cbOH8.Items.Add("Jog Up X 10 ms")
+        cbOH8.Items.Add("Jog Down X 10 ms")
+        cbOH8.Items.Add("Jog Up Pulse")
+        cbOH8.Items.Add("Jog Down Pulse")
+        cbOH8.Items.Add("Go to %")
+        cbOH8.Items.Add("Lock @ Current")
+        cbOH8.Items.Add("Lock @ Up")
+        cbOH8.Items.Add("Lock @ Down")
+        cbOH8.Items.Add("Lock @ IP #")
+        cbOH8.Items.Add("Unlock")
+        cbOH8.Items.Add("Set IP #")
+        cbOH8.Items.Add("Command #2")
+        cbOH8.SelectedIndex = 0
+        cbOR8.Items.Add("On Release")
+        cbOR8.Items.Add("Up")
+        cbOR8.Items.Add("Down")
+        cbOR8.Items.Add("Stop")
+        cbOR8.Items.Add("Go to IP #")
+        cbOR8.Items.Add("Next IP Up")
+        cbOR8.Items.Add("Next IP Down")
+        cbOR8.Items.Add("Go to Pulse #")
+        cbOR8.Items.Add("Jog Up X 10 ms")
+        cbOR8.Items.Add("Jog Down X 10 ms")
+        cbOR8.Items.Add("Jog Up Pulse")
+        cbOR8.Items.Add("Jog Down Pulse")
+        cbOR8.Items.Add("Go to %")
+        cbOR8.Items.Add("Lock @ Current")
+        cbOR8.Items.Add("Lock @ Up")
+        cbOR8.Items.Add("Lock @ Down")
+        cbOR8.Items.Add("Lock @ IP #")
+        cbOR8.Items.Add("Unlock")
+        cbOR8.Items.Add("Set IP #")
+        cbOR8.Items.Add("Command #3")
+        cbOR8.SelectedIndex = 0
+
+        'Set Defaults
+        RED = System.Drawing.ColorTranslator.ToOle(Color.Red)
+        ' ToOle returns an Integer in OLE order, with red in the low byte and blue in the high
+        ' byte. White gives 16777215 (&HFFFFFF), and ToString keeps it as that decimal text rather
+        ' than as a number.
+        WHITE = System.Drawing.ColorTranslator.ToOle(Color.White).ToString
+
+        ' Color.Lime gives 65280 (&H00FF00), which is full-intensity green. Color.Green would give
+        ' 32768 (&H008000), a darker shade.
+        GREEN = System.Drawing.ColorTranslator.ToOle(Color.Lime)
+        ' The form always opens as disconnected, whatever the port state, and the label is shown
+        ' in red to match.
+        blnConnected = False
+        lblCD.Text = "Disconnected"
+        ' FromOle turns RED back into Color.Red. RED holds 255 (&H0000FF) because OLE colours keep
+        ' red in the low byte.
+        lblCD.ForeColor = System.Drawing.ColorTranslator.FromOle(RED)
+        ' determine serial ports available and reset ports
+        If ValidatePort() = False Then
+            'If no serial ports are found show MSG and Quit
+            MsgBox("There are no available comm ports on this compuuter.", MsgBoxStyle.OkOnly, "ERROR")
+            End
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Runs on a normal close of the form. It is not reached after the End in frmHome_Load.
+    ''' </summary>
+    Private Sub frmHome_FormClosed(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+        ' DiscardInBuffer and Close are only reached on an open port. DiscardInBuffer throws
+        ' InvalidOperationException on a closed one.
+        If SerialPort1.IsOpen = True Then
+            ' Drops bytes that were received but not yet read, so none are left queued when the
+            ' port closes.
+            SerialPort1.DiscardInBuffer()
+            SerialPort1.Close()
+        End If
+
+        lblEPu.Text = ""
+    End Sub
+
+End Class
