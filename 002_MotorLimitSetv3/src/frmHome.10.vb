@@ -598,4 +598,37 @@ legacy:
         SerialPort1.Write(msg, 0, 12)
     End Sub
 
+    ''' <summary>
+    ''' Gives every keypad on the line the address in txtADDR, sent as three bytes after the
+    ''' all-keypads destination. No reply is read.
+    ''' </summary>
+    Private Sub Set_Group_Address()
+        dah = 0
+        dam = 0
+        dal = 0
+        If KP = "L" Then
+            dah = &HFF
+            dam = &HFF
+            dal = &HFF
+        End If
+        Me.txtADDR.Text = UCase(Me.txtADDR.Text)
+        strInput = txtADDR.Text
+        convert()
+        Dim n1 As Short = aa(1) * 16 + aa(2)
+        Dim n2 As Short = aa(3) * 16 + aa(4)
+        Dim n3 As Short = aa(5) * 16 + aa(6)
+        cs = Hex(1125 + dal + dam + dah + n1 + n2 + n3)
+        If KP = "L" Then cs = Hex(1387 + dal + dam + dah + n1 + n2 + n3)
+        For intCount = 1 To Len(cs)
+            b(intCount) = Mid(cs, intCount, 1)
+        Next
+        checkSum()
+        Dim msg() As Byte = {&H6F, &HF1, 9, &HFE, &HFF, &HFF, dal, dam, dah, n1, n2, n3, c(1), c(2)}
+        If KP = "L" Then
+            Dim msg1() As Byte = {&H7F, &HF1, &HFF, &HFE, &HFF, &HFF, dah, dam, dal, n1, n2, n3, c(1), c(2)}
+            msg = msg1
+        End If
+        SerialPort1.Write(msg, 0, 14)
+    End Sub
+
 End Class

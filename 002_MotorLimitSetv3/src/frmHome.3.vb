@@ -113,7 +113,6 @@ Partial Friend Class frmHome
         End If
 
     End Sub
-    Private Declare Function GetTickCount Lib "kernel32" () As Integer
     ''' <summary>
     ''' Busy-waits about 125 ms on the calling thread, so the form neither repaints nor handles
     ''' input meanwhile.

@@ -15,12 +15,14 @@
     Public WithEvents mnuCom As Microsoft.VisualBasic.Compatibility.VB6.ToolStripMenuItemArray
 
     ''' <summary>
-    ''' GetTickCount gives milliseconds since Windows started as an unsigned 32-bit count, but it is
-    ''' read here into a signed Integer. After about 24.8 days of uptime it reads negative, and
-    ''' after about 49.7 days it wraps back to zero. A delay measured as "now minus start" can
-    ''' therefore come out wrong across either point.
+    ''' GetTickCount gives Environment.TickCount, the milliseconds since the system started, as a
+    ''' signed Integer. After about 24.8 days of uptime it reads negative, and after about 49.7
+    ''' days it wraps back to zero. A delay measured as "now minus start" can therefore come out
+    ''' wrong across either point.
     ''' </summary>
-    Private Declare Function GetTickCount Lib "kernel32" () As Integer
+    Private Function GetTickCount() As Integer
+        Return Environment.TickCount
+    End Function
 
     ''' <summary>
     ''' StreamWriter buffers its output, so text reaches the file only after Flush, Close or
