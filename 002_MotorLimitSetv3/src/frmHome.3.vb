@@ -203,6 +203,33 @@ Partial Friend Class frmHome
         End Try
 
     End Sub
+    ''' <summary>
+    ''' Opens the port that portsCB set up and enables the configuration frames. A port that will
+    ''' not open leaves the form disconnected and says so in lblEPu.
+    ''' </summary>
+    Private Sub cmdCONNECT_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdCONNECT.Click
+        On Error GoTo ERROR1
+        SerialPort1.Open()
+        blnConnected = True
+        lblCD.Text = "Connected"
+        lblCD.ForeColor = System.Drawing.ColorTranslator.FromOle(GREEN)
+        frmCONFIG.Enabled = True
+        frm1.Enabled = True
+        frm2.Enabled = True
+        frm3.Enabled = True
+        frm4.Enabled = True
+        frm5.Enabled = True
+        frm6.Enabled = True
+        frm7.Enabled = True
+        frm8.Enabled = True
+        Exit Sub
+ERROR1:
+        Beep()
+        blnConnected = False
+        lblCD.Text = "Disconnected"
+        lblCD.ForeColor = System.Drawing.ColorTranslator.FromOle(RED)
+        lblEPu.Text = "ERROR, CAN NOT OPEN " & SerialPort1.PortName
+    End Sub
     Private Sub c1_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles c1.CheckedChanged
         If c1.CheckState = CheckState.Checked Then
             frm1.Text = "Switch, DC 1 is SEQUENCE"

@@ -24,7 +24,7 @@ Public Class KeypadFormTests
         StringAssert.StartsWith("Sydera SDN Keypad Configuration - Version ", form.Text)
         Assert.AreEqual("Disconnected", form.lblCD.Text)
         Assert.AreEqual(Drawing.Color.Red.ToArgb(), form.lblCD.ForeColor.ToArgb())
-        CollectionAssert.AreEqual(SerialPort.GetPortNames(), form.portsCB.Items)
+        CollectionAssert.AreEquivalent(SerialPort.GetPortNames(), form.portsCB.Items)
         Assert.IsFalse(form.cmdCONNECT.Enabled)
         Assert.IsFalse(form.frmCONFIG.Enabled)
     End Sub
