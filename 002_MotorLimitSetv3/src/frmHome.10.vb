@@ -598,6 +598,21 @@ legacy:
         SerialPort1.Write(msg, 0, 12)
     End Sub
 
+    Private Sub cmdKEYPAD_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdKEYPAD.Click
+        Set_Keypad_Type()
+    End Sub
+
+    ''' <summary>
+    ''' The chosen type offsets IP numbers as Get_Keypad_Type does for it: 1 for ILT2, 0 for ILT3.
+    ''' </summary>
+    Private Sub RBILT2_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RBILT2.CheckedChanged
+        If RBILT2.Checked = True Then ipoff = 1
+    End Sub
+
+    Private Sub RBILT3_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RBILT3.CheckedChanged
+        If RBILT3.Checked = True Then ipoff = 0
+    End Sub
+
     ''' <summary>
     ''' Gives every keypad on the line the address in txtADDR, sent as three bytes after the
     ''' all-keypads destination. No reply is read.

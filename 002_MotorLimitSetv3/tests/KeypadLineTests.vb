@@ -50,6 +50,27 @@ Public Class KeypadLineTests
         Pump(Function() Not timers.Any(Function(t) t.Enabled))
     End Sub
 
+    ' Answers the next message box as a user would, with the button of that text.
+    Private Sub AnswerMessageBox(ByVal button As String)
+        Dim timer As New Timer With {.Interval = 300}
+        AddHandler timer.Tick,
+            Sub()
+                For Each box In Application.OpenForms.Cast(Of Form).Where(Function(f) f IsNot form).ToList()
+                    For Each choice In box.Controls.OfType(Of Button).Where(Function(b) b.Text = button).ToList()
+                        timer.Stop()
+                        choice.PerformClick()
+                    Next
+                Next
+            End Sub
+        timer.Start()
+    End Sub
+
+    Private Sub OpenConnected()
+        StartLine("OPEN:/dev/null")
+        OpenForm()
+        form.cmdCONNECT.PerformClick()
+    End Sub
+
     <TearDown>
     Public Sub Close()
         If form IsNot Nothing Then
@@ -196,5 +217,100 @@ Public Class KeypadLineTests
         GetConfig()
         Assert.AreEqual("Legacy ILT2", form.lblFM.Text)
         AssertMixedConfiguration()
+    End Sub
+
+    <Test>
+    Public Sub SetGroupAllAddressGivesTheKeypadTheNewAddress()
+        StartKeypad()
+        OpenForm()
+        form.cmdCONNECT.PerformClick()
+        form.txtADDR.Text = "0A0B0C"
+        AnswerMessageBox("OK")
+        form.cmdSGA.PerformClick()
+        Assert.AreEqual("", form.lblEPu.Text)
+
+        form.txtADDR.Text = "12345"
+        form.cmdSGA.PerformClick()
+        Assert.AreEqual("ERROR, INVALID GROUP ADDRESS, 0 ADDED", form.lblEPu.Text)
+        Assert.AreEqual("123450", form.txtADDR.Text)
+        AnswerMessageBox("Cancel")
+        form.cmdSGA.PerformClick()
+
+        GetConfig()
+        Assert.AreEqual("0A0B0C", form.txtADDR.Text)
+    End Sub
+
+    <Test>
+    Public Sub SetKeypadTypeSendsTheChosenType()
+        StartKeypad()
+        OpenForm()
+        form.cmdCONNECT.PerformClick()
+        GetConfig()
+        Assert.AreEqual("ILT3 New", form.lblFM.Text)
+        form.RBILT2.Checked = True
+        form.cmdKEYPAD.PerformClick()
+        GetConfig()
+        Assert.AreEqual("ILT2 New", form.lblFM.Text)
+        form.RBILT3.Checked = True
+        form.cmdKEYPAD.PerformClick()
+        GetConfig()
+        Assert.AreEqual("ILT3 New", form.lblFM.Text)
+    End Sub
+
+    <Test>
+    Public Sub ChosenTypeOffsetsGoToIpNumbers()
+        StartKeypad()
+        OpenForm()
+        form.cmdCONNECT.PerformClick()
+        form.csw.Checked = True
+        form.RBILT2.Checked = True
+        form.cbOP1.SelectedItem = "Go to IP #"
+        form.t1.Text = "5"
+        form.cmdSET.PerformClick()
+        form.cmdCLR.PerformClick()
+        GetConfig()
+        Assert.AreEqual("ILT2 New", form.lblFM.Text)
+        Assert.AreEqual("Go to IP #", form.cbOP1.Text)
+        Assert.AreEqual("5", form.t1.Text)
+    End Sub
+
+    <Test>
+    Public Sub EditingAButtonShowsWhatItsActionNeeds()
+        OpenConnected()
+        form.cbOP1.SelectedItem = "Group"
+        Assert.IsTrue(form.rb2.Checked)
+        Assert.IsTrue(form.t5.Visible)
+        Assert.IsFalse(form.rb1.Enabled Or form.rb3.Enabled Or form.rb4.Enabled Or form.c1.Enabled)
+        form.cbOP1.SelectedItem = "Up"
+        Assert.IsTrue(form.rb1.Enabled And form.rb3.Enabled And form.rb4.Enabled And form.c1.Enabled)
+
+        form.c2.Checked = True
+        CollectionAssert.AreEqual({"Command #1", "Command #2", "Command #3"}, {form.cbOP2.Text, form.cbOH2.Text, form.cbOR2.Text})
+
+        form.cbOP3.SelectedItem = "Lock @ Up"
+        Assert.IsTrue(form.t14.Visible)
+        Assert.IsFalse(form.t11.Visible)
+        form.cbOP3.SelectedItem = "Go to %"
+        Assert.IsFalse(form.t14.Visible)
+        Assert.IsTrue(form.t11.Visible)
+    End Sub
+
+    <Test>
+    Public Sub ClearDataFieldsAndAnimeoDefaultResetTheForm()
+        OpenConnected()
+        For Each clearing In New Action() {AddressOf form.cmdCLR.PerformClick, AddressOf form.rbAD.PerformClick}
+            form.cbOP1.SelectedItem = "Go to IP #"
+            form.t1.Text = "9"
+            form.rb4.Checked = True
+            form.c8.Checked = True
+            form.txtPP.Text = "ABCDEF"
+            clearing()
+            Assert.AreEqual(0, form.cbOP1.SelectedIndex)
+            Assert.AreEqual("1", form.t1.Text)
+            Assert.IsTrue(form.rb1.Checked)
+            Assert.IsFalse(form.c8.Checked)
+            Assert.AreEqual(0, form.cbOP8.SelectedIndex)
+            Assert.AreEqual("", form.txtPP.Text)
+        Next
     End Sub
 End Class
