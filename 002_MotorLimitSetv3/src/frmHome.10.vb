@@ -646,4 +646,87 @@ legacy:
         SerialPort1.Write(msg, 0, 14)
     End Sub
 
+    Private Sub cmdSAVE_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSAVE.Click
+        Dim dialog As New SaveFileDialog
+        If dialog.ShowDialog() = DialogResult.OK Then Save_Settings(dialog.FileName)
+    End Sub
+
+    Private Sub cmdIMP_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdIMP.Click
+        Dim dialog As New OpenFileDialog
+        If dialog.ShowDialog() = DialogResult.OK Then Import_Settings(dialog.FileName)
+    End Sub
+
+    ''' <summary>
+    ''' Writes the configuration on the screen, one value a line: ILT2 chosen, Use Switch Address,
+    ''' txtADDR and txtPP, then for each button its Sequence box, its press, hold and release
+    ''' choices, its target (1 Group All to 4 Specific Motor) and its five boxes. Import_Settings
+    ''' reads them back in the same order.
+    ''' </summary>
+    Private Sub Save_Settings(ByVal path As String)
+        On Error GoTo ERROR1
+        OSW = New System.IO.StreamWriter(path)
+        OSW.WriteLine(RBILT2.Checked)
+        OSW.WriteLine(csw.Checked)
+        OSW.WriteLine(txtADDR.Text)
+        OSW.WriteLine(txtPP.Text)
+        For n = 1 To 8
+            OSW.WriteLine(Field("c" & n).Checked)
+            OSW.WriteLine(Field("cbOP" & n).SelectedIndex)
+            OSW.WriteLine(Field("cbOH" & n).SelectedIndex)
+            OSW.WriteLine(Field("cbOR" & n).SelectedIndex)
+            For k = 1 To 4
+                If Field("rb" & (4 * n - 4 + k)).Checked Then OSW.WriteLine(k)
+            Next
+            For k = 5 * n - 4 To 5 * n
+                OSW.WriteLine(Field("t" & k).Text)
+            Next
+        Next
+        OSW.Close()
+        Exit Sub
+ERROR1:
+        If Not OSW Is Nothing Then OSW.Close()
+        Beep()
+        lblEPu.Text = "ERROR, SETTINGS NOT SAVED"
+    End Sub
+
+    ''' <summary>
+    ''' Puts a file of Save_Settings back on the screen. Each choice is set before its boxes,
+    ''' because setting a choice raises its SelectedIndexChanged, which resets them.
+    ''' </summary>
+    Private Sub Import_Settings(ByVal path As String)
+        On Error GoTo ERROR1
+        OSR = New System.IO.StreamReader(path)
+        If CBool(Next_Setting()) Then RBILT2.Checked = True Else RBILT3.Checked = True
+        csw.Checked = CBool(Next_Setting())
+        txtADDR.Text = Next_Setting()
+        txtPP.Text = Next_Setting()
+        For n = 1 To 8
+            Field("c" & n).Checked = CBool(Next_Setting())
+            Field("cbOP" & n).SelectedIndex = CInt(Next_Setting())
+            Field("cbOH" & n).SelectedIndex = CInt(Next_Setting())
+            Field("cbOR" & n).SelectedIndex = CInt(Next_Setting())
+            Field("rb" & (4 * n - 4 + CInt(Next_Setting()))).Checked = True
+            For k = 5 * n - 4 To 5 * n
+                Field("t" & k).Text = Next_Setting()
+            Next
+        Next
+        OSR.Close()
+        Exit Sub
+ERROR1:
+        If Not OSR Is Nothing Then OSR.Close()
+        Beep()
+        lblEPu.Text = "ERROR, NOT A SETTINGS FILE"
+    End Sub
+
+    ' The next line of the settings file; a file that ends early is not a settings file.
+    Private Function Next_Setting() As String
+        Next_Setting = OSR.ReadLine()
+        If Next_Setting Is Nothing Then Err.Raise(62)
+    End Function
+
+    ' The control of that name, wherever it stands on the form.
+    Private Function Field(ByVal name As String) As Object
+        Return Me.Controls.Find(name, True)(0)
+    End Function
+
 End Class

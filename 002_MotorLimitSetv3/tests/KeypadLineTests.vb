@@ -50,16 +50,16 @@ Public Class KeypadLineTests
         Pump(Function() Not timers.Any(Function(t) t.Enabled))
     End Sub
 
-    ' Answers the next message box as a user would, with the button of that text.
-    Private Sub AnswerMessageBox(ByVal button As String)
+    ' Answers the next dialog or message box as a user would: types the file name, if one is
+    ' given, and presses the button of that text.
+    Private Sub AnswerDialog(ByVal button As String, Optional ByVal fileName As String = Nothing)
         Dim timer As New Timer With {.Interval = 300}
         AddHandler timer.Tick,
             Sub()
                 For Each box In Application.OpenForms.Cast(Of Form).Where(Function(f) f IsNot form).ToList()
-                    For Each choice In box.Controls.OfType(Of Button).Where(Function(b) b.Text = button).ToList()
-                        timer.Stop()
-                        choice.PerformClick()
-                    Next
+                    timer.Stop()
+                    If fileName IsNot Nothing Then box.Controls.OfType(Of ComboBox).First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = fileName
+                    box.Controls.OfType(Of Button).First(Function(b) b.Text = button).PerformClick()
                 Next
             End Sub
         timer.Start()
@@ -225,7 +225,7 @@ Public Class KeypadLineTests
         OpenForm()
         form.cmdCONNECT.PerformClick()
         form.txtADDR.Text = "0A0B0C"
-        AnswerMessageBox("OK")
+        AnswerDialog("OK")
         form.cmdSGA.PerformClick()
         Assert.AreEqual("", form.lblEPu.Text)
 
@@ -233,7 +233,7 @@ Public Class KeypadLineTests
         form.cmdSGA.PerformClick()
         Assert.AreEqual("ERROR, INVALID GROUP ADDRESS, 0 ADDED", form.lblEPu.Text)
         Assert.AreEqual("123450", form.txtADDR.Text)
-        AnswerMessageBox("Cancel")
+        AnswerDialog("Cancel")
         form.cmdSGA.PerformClick()
 
         GetConfig()
@@ -312,5 +312,33 @@ Public Class KeypadLineTests
             Assert.AreEqual(0, form.cbOP8.SelectedIndex)
             Assert.AreEqual("", form.txtPP.Text)
         Next
+    End Sub
+
+    <Test>
+    Public Sub SaveSettingsThenImportSettingsBringsTheConfigurationBack()
+        OpenConnected()
+        form.csw.Checked = True
+        form.RBILT2.Checked = True
+        form.txtADDR.Text = "0C0D0E"
+        SetMixedConfiguration()
+        Dim settings = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString() & ".txt")
+        AnswerDialog("Save", settings)
+        form.cmdSAVE.PerformClick()
+        form.cmdCLR.PerformClick()
+        form.RBILT3.Checked = True
+        Assert.AreEqual(0, form.cbOP2.SelectedIndex)
+
+        AnswerDialog("Open", settings)
+        form.cmdIMP.PerformClick()
+        AssertMixedConfiguration()
+        Assert.IsTrue(form.csw.Checked)
+        Assert.IsTrue(form.RBILT2.Checked)
+        Assert.AreEqual("0C0D0E", form.txtADDR.Text)
+
+        File.WriteAllText(settings, "not settings")
+        AnswerDialog("Open", settings)
+        form.cmdIMP.PerformClick()
+        Assert.AreEqual("ERROR, NOT A SETTINGS FILE", form.lblEPu.Text)
+        File.Delete(settings)
     End Sub
 End Class
