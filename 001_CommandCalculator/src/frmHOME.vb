@@ -280,7 +280,7 @@ Public Class frmHOME
                 Generate()
                 txtFRAME.Text = "FC " & length & " " & RevNode & " "
                 txtFRAME.Text = txtFRAME.Text & txtSADDR.Text & " " & RevInv & " "
-                txtFRAME.Text = txtFRAME.Text & "FC " & Hex(d(1)) & Hex(d(2)) & " "
+                txtFRAME.Text = txtFRAME.Text & "FC " & d(1).ToString("X2") & d(2).ToString("X2") & " "
                 txtFRAME.Text = txtFRAME.Text & "FF "
             Case "Go to %"
                 cmdCalc.Visible = True
@@ -302,7 +302,7 @@ Public Class frmHOME
                 Generate()
                 txtFRAME.Text = "FC " & length & " " & RevNode & " "
                 txtFRAME.Text = txtFRAME.Text & txtSADDR.Text & " " & RevInv & " "
-                txtFRAME.Text = txtFRAME.Text & "FB " & Hex(d(1)) & Hex(d(2)) & " "
+                txtFRAME.Text = txtFRAME.Text & "FB " & d(1).ToString("X2") & d(2).ToString("X2") & " "
                 txtFRAME.Text = txtFRAME.Text & "FF "
             Case "Go to IP #"
                 cmdCalc.Visible = True
@@ -324,7 +324,7 @@ Public Class frmHOME
                 Generate()
                 txtFRAME.Text = "FC " & length & " " & RevNode & " "
                 txtFRAME.Text = txtFRAME.Text & txtSADDR.Text & " " & RevInv & " "
-                txtFRAME.Text = txtFRAME.Text & "FD " & Hex(d(1)) & Hex(d(2)) & " "
+                txtFRAME.Text = txtFRAME.Text & "FD " & d(1).ToString("X2") & d(2).ToString("X2") & " "
                 txtFRAME.Text = txtFRAME.Text & "FF "
             Case "Next IP Up"
                 svalue = ssvalue + 254
@@ -358,7 +358,7 @@ Public Class frmHOME
                 Generate()
                 txtFRAME.Text = "FB " & length & " " & RevNode & " "
                 txtFRAME.Text = txtFRAME.Text & txtSADDR.Text & " " & RevInv & " "
-                txtFRAME.Text = txtFRAME.Text & "FB " & Hex(d(1)) & Hex(d(2)) & " "
+                txtFRAME.Text = txtFRAME.Text & "FB " & d(1).ToString("X2") & d(2).ToString("X2") & " "
                 txtFRAME.Text = txtFRAME.Text & "FF "
             Case "Jog Up 10 ms"
                 cmdCalc.Visible = True
@@ -380,7 +380,7 @@ Public Class frmHOME
                 Generate()
                 txtFRAME.Text = "FB " & length & " " & RevNode & " "
                 txtFRAME.Text = txtFRAME.Text & txtSADDR.Text & " " & RevInv & " "
-                txtFRAME.Text = txtFRAME.Text & "FA " & Hex(d(1)) & Hex(d(2)) & " "
+                txtFRAME.Text = txtFRAME.Text & "FA " & d(1).ToString("X2") & d(2).ToString("X2") & " "
                 txtFRAME.Text = txtFRAME.Text & "FF "
             Case "Jog Up Pulses"
                 cmdCalc.Visible = True
@@ -401,7 +401,7 @@ Public Class frmHOME
                 Generate()
                 txtFRAME.Text = "FB " & length & " " & RevNode & " "
                 txtFRAME.Text = txtFRAME.Text & txtSADDR.Text & " " & RevInv & " "
-                txtFRAME.Text = txtFRAME.Text & "FC " & Hex(d(1)) & Hex(d(2)) & " "
+                txtFRAME.Text = txtFRAME.Text & "FC " & d(1).ToString("X2") & d(2).ToString("X2") & " "
                 txtFRAME.Text = txtFRAME.Text & "FF "
             Case "Jog Down Pulses"
                 cmdCalc.Visible = True
@@ -423,7 +423,7 @@ Public Class frmHOME
                 Generate()
                 txtFRAME.Text = "FB " & length & " " & RevNode & " "
                 txtFRAME.Text = txtFRAME.Text & txtSADDR.Text & " " & RevInv & " "
-                txtFRAME.Text = txtFRAME.Text & "FD " & Hex(d(1)) & Hex(d(2)) & " "
+                txtFRAME.Text = txtFRAME.Text & "FD " & d(1).ToString("X2") & d(2).ToString("X2") & " "
                 txtFRAME.Text = txtFRAME.Text & "FF "
             Case "Lock Current"
                 cmdCalc.Visible = True
@@ -1051,7 +1051,7 @@ Public Class frmHOME
                 ' not counted.
                 txtACK.Text = "CE F0 8F "
                 txtACK.Text = txtACK.Text & RevInv & " " & txtSADDR.Text & " "
-                txtACK.Text = txtACK.Text & " " & " FFFF " & Hex(d(1)) & Hex(d(2)) & " "
+                txtACK.Text = txtACK.Text & " " & " FFFF " & d(1).ToString("X2") & d(2).ToString("X2") & " "
                 ' The 510 is the FF FF pair. Example: limit 450 = 1C2 gives "FE3D" after
                 ' complementing, so d(1) = 3D (61) and d(2) = FE (254).
                 svalue = 589 + d(1) + d(2) + 510
@@ -1102,7 +1102,7 @@ Public Class frmHOME
                 ' 624 = F2 (242) + EF (239) + 8F (143). The 00 byte adds nothing to the sum.
                 txtACK.Text = "F2 EF 8F "
                 txtACK.Text = txtACK.Text & RevInv & " " & txtSADDR.Text & " "
-                txtACK.Text = txtACK.Text & Hex(d(1)) & Hex(d(2)) & " "
+                txtACK.Text = txtACK.Text & d(1).ToString("X2") & d(2).ToString("X2") & " "
                 ' The position is sent as 255 minus its percentage of the limit, rounded to a
                 ' whole number. Example: 147 of 450 is 32.67%, and 255 - 32.67 rounds to 222 = DE.
                 ' The limit must not be zero, or the conversion to Short fails.

@@ -104,10 +104,10 @@ Public Class FrameTests
         form.cbFB.SelectedItem = "Get Limit"
         Assert.AreEqual("DE F4 FF 808080 ADAEF5 06A1", form.txtFRAME.Text)
         Assert.AreEqual("CE F0 8F ADAEF5 808080   FFFF 3DFE FF 0956", form.txtACK.Text)
-        form.txtLIMIT.Text = "600"
+        form.txtLIMIT.Text = "500"
         Assert.IsTrue(form.cmdDET.Visible)
         form.cmdDET.PerformClick()
-        Assert.AreEqual("CE F0 8F ADAEF5 808080   FFFF A7FD FF 09BF", form.txtACK.Text)
+        Assert.AreEqual("CE F0 8F ADAEF5 808080   FFFF 0BFE FF 0924", form.txtACK.Text)
         Assert.IsFalse(form.cmdDET.Visible)
     End Sub
 
