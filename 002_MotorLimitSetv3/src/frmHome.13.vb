@@ -93,7 +93,7 @@ Partial Friend Class frmHome
         Else : t37.Text = input(1) + input(2)
         End If
 
-        If b7coh = 239 Then        'Angle or Position decision
+        If b8coh = 239 Then        'Angle or Position decision
             If RBILT3.Checked = True Then
                 t37.Text = Math.Round(255 - rcvBuf(18))
             Else : t37.Text = Math.Round((255 - rcvBuf(18)) / 255 * 100)

@@ -210,6 +210,7 @@ Partial Friend Class frmHome
     Private Sub cmdCONNECT_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdCONNECT.Click
         On Error GoTo ERROR1
         SerialPort1.Open()
+        cmdCONNECT.Enabled = False
         blnConnected = True
         lblCD.Text = "Connected"
         lblCD.ForeColor = System.Drawing.ColorTranslator.FromOle(GREEN)

@@ -144,6 +144,8 @@ Public Class KeypadLineTests
         Assert.IsTrue(form.SerialPort1.IsOpen)
         Assert.IsTrue(form.frmCONFIG.Enabled)
         Assert.IsTrue(form.cbOP1.Enabled AndAlso form.cbOP8.Enabled)
+        form.cmdCONNECT.PerformClick()
+        Assert.AreEqual("Connected", form.lblCD.Text)
 
         Dim serial = form.SerialPort1
         form.Close()
@@ -266,12 +268,17 @@ Public Class KeypadLineTests
         form.RBILT2.Checked = True
         form.cbOP1.SelectedItem = "Go to IP #"
         form.t1.Text = "5"
+        form.cbOH7.SelectedItem = "Up"
+        form.cbOH8.SelectedItem = "Go to %"
+        form.t37.Text = "50"
         form.cmdSET.PerformClick()
         form.cmdCLR.PerformClick()
         GetConfig()
         Assert.AreEqual("ILT2 New", form.lblFM.Text)
         Assert.AreEqual("Go to IP #", form.cbOP1.Text)
         Assert.AreEqual("5", form.t1.Text)
+        Assert.AreEqual("Go to %", form.cbOH8.Text)
+        Assert.AreEqual("50", form.t37.Text)
     End Sub
 
     <Test>
