@@ -196,6 +196,29 @@ Public Class KeypadLineTests
     End Sub
 
     <Test>
+    Public Sub SetConfigWithoutSwitchAddressAsksFirstThenAddressesEveryKeypad()
+        StartKeypad()
+        OpenForm()
+        form.cmdCONNECT.PerformClick()
+        form.txtADDR.Text = "0A0B0C"
+        form.cbOP1.SelectedItem = "Down"
+        AnswerDialog("Cancel")
+        form.cmdSET.PerformClick()
+        GetConfig()
+        Assert.AreEqual("000001", form.txtADDR.Text)
+        Assert.AreEqual(0, form.cbOP1.SelectedIndex)
+
+        form.txtADDR.Text = "0A0B0C"
+        form.cbOP1.SelectedItem = "Down"
+        AnswerDialog("OK")
+        form.cmdSET.PerformClick()
+        form.cmdCLR.PerformClick()
+        GetConfig()
+        Assert.AreEqual("0A0B0C", form.txtADDR.Text)
+        Assert.AreEqual("Down", form.cbOP1.Text)
+    End Sub
+
+    <Test>
     Public Sub GetConfigWithNoKeypadAnsweringSaysSo()
         StartLine("OPEN:/dev/null")
         OpenForm()
