@@ -1052,9 +1052,9 @@ Public Class frmHOME
                 txtACK.Text = "CE F0 8F "
                 txtACK.Text = txtACK.Text & RevInv & " " & txtSADDR.Text & " "
                 txtACK.Text = txtACK.Text & " " & " FFFF " & d(1).ToString("X2") & d(2).ToString("X2") & " "
-                ' The 510 is the FF FF pair. Example: limit 450 = 1C2 gives "FE3D" after
-                ' complementing, so d(1) = 3D (61) and d(2) = FE (254).
-                svalue = 589 + d(1) + d(2) + 510
+                ' The 510 is the FF FF pair, and the PreSet byte is added as sent. Example: limit
+                ' 450 = 1C2 gives "FE3D" after complementing, so d(1) = 3D (61) and d(2) = FE (254).
+                svalue = 589 + d(1) + d(2) + 510 + (255 - Val(txtIP.Text))
                 cs = Hex(totalm + totalg + svalue)
                 For intCount = 1 To Len(cs)
                     b(intCount) = Mid(cs, intCount, 1)
@@ -1109,9 +1109,7 @@ Public Class frmHOME
                 scratch = (255 - ((Val(txtPOS.Text)) / (Val(txtLIMIT.Text))) * 100)
                 txtACK.Text = txtACK.Text & Hex(scratch) & " 00 "
                 svalue = 624 + d(1) + d(2) + scratch
-                If txtIP.Text <> "0" Then
-                    svalue = svalue + (255 - Val(txtIP.Text))
-                Else : End If
+                svalue = svalue + (255 - Val(txtIP.Text))
                 cs = Hex(totalm + totalg + svalue)
                 For intCount = 1 To Len(cs)
                     b(intCount) = Mid(cs, intCount, 1)

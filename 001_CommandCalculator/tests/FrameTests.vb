@@ -99,15 +99,15 @@ Public Class FrameTests
     Public Sub FeedbackBuildsQueryAndExpectedReply()
         form.cbFB.SelectedItem = "Get Position"
         Assert.AreEqual("F3 F4 FF 808080 ADAEF5 06B6", form.txtFRAME.Text)
-        Assert.AreEqual("F2 EF 8F ADAEF5 808080 6CFF DE 00 FF 0889", form.txtACK.Text)
+        Assert.AreEqual("F2 EF 8F ADAEF5 808080 6CFF DE 00 FF 0988", form.txtACK.Text)
         form.txtLIMIT.Text = "450"
         form.cbFB.SelectedItem = "Get Limit"
         Assert.AreEqual("DE F4 FF 808080 ADAEF5 06A1", form.txtFRAME.Text)
-        Assert.AreEqual("CE F0 8F ADAEF5 808080   FFFF 3DFE FF 0956", form.txtACK.Text)
+        Assert.AreEqual("CE F0 8F ADAEF5 808080   FFFF 3DFE FF 0A55", form.txtACK.Text)
         form.txtLIMIT.Text = "500"
         Assert.IsTrue(form.cmdDET.Visible)
         form.cmdDET.PerformClick()
-        Assert.AreEqual("CE F0 8F ADAEF5 808080   FFFF 0BFE FF 0924", form.txtACK.Text)
+        Assert.AreEqual("CE F0 8F ADAEF5 808080   FFFF 0BFE FF 0A23", form.txtACK.Text)
         Assert.IsFalse(form.cmdDET.Visible)
     End Sub
 
