@@ -461,7 +461,7 @@ errorhandler:
         Wait()
         Wait()
         Wait()
-        SerialPort1.Read(rcvBuf, 0, 13)
+        ReadReply(13)
         ' Reply bytes 9 and 10 are stored inverted: for example, &HFB gives 4. A reply byte of 0
         ' gives 255.
         input(1) = &HFF - rcvBuf(9)
@@ -494,7 +494,7 @@ errorhandler:
         Wait()
         Wait()
         Wait()
-        SerialPort1.Read(rcvBuf, 0, 13)
+        ReadReply(13)
         input(1) = &HFF - rcvBuf(9)
         input(2) = &HFF - rcvBuf(10)
         Me.txtFM.Text = input(1) & "." & input(2)
@@ -541,7 +541,7 @@ errorhandler:
         Wait()
         Wait()
         Wait()
-        SerialPort1.Read(rcvBuf, 0, 12)
+        ReadReply(12)
         input(1) = rcvBuf(9)
         ' Reply byte 9 selects the model: 255 means ILT2 New and 254 means ILT3 New. Any other
         ' value leaves KP, ipoff and the labels as they were.

@@ -22,7 +22,7 @@ Partial Friend Class frmHome
     Private Sub tmrSW_ADDR_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tmrSW_ADDR.Tick
         On Error GoTo exithere
 
-        SerialPort1.Read(rcvBuf, 0, 11)
+        ReadReply(11)
         ' Each byte is padded to two hex digits, so the address is always six characters: bytes
         ' 0A, 1F, 03 show as "0A1F03".
         If Len(Hex(rcvBuf(3))) = 1 Then
@@ -86,9 +86,9 @@ exithere:
     Private Sub tmrPB1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tmrPB1.Tick
 
         On Error GoTo exithere
-        ' Read can return fewer bytes than asked. Slots it leaves unfilled keep the previous
-        ' reply's contents, and rcvBuf must hold at least 33 bytes.
-        SerialPort1.Read(rcvBuf, 0, 33)
+        ' The whole 33-byte reply is read, however many pieces it arrives in, so rcvBuf must hold
+        ' at least 33 bytes.
+        ReadReply(33)
 
         ' The result goes back into a Byte, so (tract - value) * mult must land in 0..255.
         ' Anything else raises an error that jumps to exithere and skips the rest of this display.
@@ -298,7 +298,7 @@ exithere:
     Private Sub tmrPB2_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tmrPB2.Tick
         On Error GoTo exithere
 
-        SerialPort1.Read(rcvBuf, 0, 33)
+        ReadReply(33)
 
         rcvBuf(14) = (tract - rcvBuf(14)) * mult
         rcvBuf(15) = (tract - rcvBuf(15)) * mult

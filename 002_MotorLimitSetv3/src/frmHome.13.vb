@@ -161,9 +161,8 @@ Partial Friend Class frmHome
 
 
     Private Sub tmrSGA_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tmrSGA.Tick
-        ' Read may return fewer than the 35 bytes asked for; bytes not overwritten keep their
-        ' earlier values.
-        SerialPort1.Read(rcvBuf, 0, &H23)
+        ' The whole 35-byte reply is read, however many pieces it arrives in.
+        ReadReply(&H23)
         If rb2.Checked = True Then
             ' Decoded values replace the raw bytes in rcvBuf. Example with KP "L": &H3C becomes
             ' 255 - 60 = 195, shown as C3.

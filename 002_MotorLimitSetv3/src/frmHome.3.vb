@@ -127,6 +127,18 @@ Partial Friend Class frmHome
     End Sub
 
     ''' <summary>
+    ''' Reads a whole reply of count bytes into rcvBuf from index 0. Read may return fewer bytes
+    ''' than asked, so it reads again for the rest; a reply that stops short raises a
+    ''' TimeoutException after ReadTimeout.
+    ''' </summary>
+    Sub ReadReply(ByVal count As Integer)
+        Dim got As Integer = 0
+        Do While got < count
+            got = got + SerialPort1.Read(rcvBuf, got, count - got)
+        Loop
+    End Sub
+
+    ''' <summary>
     ''' Maps the code in input(1) to an index ci from 0 to 19. The listed codes are not contiguous
     ''' and 238 maps to 19; any other value leaves ci unchanged.
     ''' </summary>

@@ -261,7 +261,7 @@ Partial Class frmHome
         Wait()
         ' rcvBuf must hold at least 33 bytes. Position 13 carries the reply code that the A*
         ' routines test, and 14–16 carry the address bytes.
-        Call SerialPort1.Read(rcvBuf, 0, 33)
+        Call ReadReply(33)
         ' Bytes 14–16 are rewritten in place, so A254, A190 and PP_Addr see the transformed values
         ' and must run only after Get_Data. A result outside 0–255 raises an overflow to out, and
         ' any earlier byte in this group stays rewritten.

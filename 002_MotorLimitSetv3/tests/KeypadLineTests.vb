@@ -154,7 +154,7 @@ Public Class KeypadLineTests
 
     <Test>
     Public Sub SetConfigThenGetConfigBringsItBack()
-        StartKeypad()
+        StartKeypad("--slow")
         OpenForm()
         form.cmdCONNECT.PerformClick()
         form.csw.Checked = True

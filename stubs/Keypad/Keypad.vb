@@ -3,11 +3,12 @@
 ' configuration program sends it (its address, its type, the eight button frames and the group
 ' frame) and answers the program's queries from that. Frames are read by their length byte, and a
 ' frame whose checksum is wrong is ignored. Started with --legacy it plays a legacy ILT2 keypad,
-' which neither answers the type query nor takes a new type.
+' which neither answers the type query nor takes a new type. Started with --slow it sends each
+' reply in two halves, the second 700 ms after the first, as a keypad that answers slowly.
 Module Keypad
     ' The firmware version this keypad reports, major and minor.
     ReadOnly firmware() As Byte = {5, 2}
-    Dim legacy As Boolean
+    Dim legacy, slow As Boolean
     Dim address() As Byte = {0, 0, 1}
     Dim keypadType As Byte = &HFE
     ' Seven bytes each for press, hold and release of buttons 1 (index 0) to 8.
@@ -18,6 +19,7 @@ Module Keypad
 
     Sub Main(ByVal args() As String)
         legacy = args.Contains("--legacy")
+        slow = args.Contains("--slow")
         For button = 0 To 7
             buttons(button) = Unset(21)
         Next
@@ -82,6 +84,12 @@ Module Keypad
         Dim check = Sum(reply, reply.Count)
         reply.Add(CByte(check \ 256))
         reply.Add(CByte(check And 255))
+        If slow Then
+            output.Write(reply.ToArray(), 0, reply.Count \ 2)
+            output.Flush()
+            Threading.Thread.Sleep(700)
+            reply.RemoveRange(0, reply.Count \ 2)
+        End If
         output.Write(reply.ToArray(), 0, reply.Count)
         output.Flush()
     End Sub
