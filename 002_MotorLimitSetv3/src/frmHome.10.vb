@@ -12,7 +12,7 @@ Partial Friend Class frmHome
         strc = Me.cbOR8.Text
         Me.t38.Visible = False
         Me.t38.Text = "8"
-        lock8 = "no"
+        If b8cop < &HDB Or b8cop > &HDF Then lock8 = "no"
         ip24 = "no"
         Select Case strc
             Case "On Release"
@@ -92,7 +92,7 @@ Partial Friend Class frmHome
         Me.t8.Visible = False
         Me.t8.Text = "2"
         ip6 = "no"
-        lock2 = "no"
+        If b2cop < &HDB Or b2cop > &HDF Then lock2 = "no"
         Select Case strc
             Case "On Release"
                 b2cor = &HFF
@@ -425,8 +425,8 @@ errorhandler:
     End Sub
 
     Private Sub Get_FirmWare()
-        ' Errors are skipped from here on, so a failed write or read continues with whatever
-        ' rcvBuf already holds.
+        ' Errors are skipped from here on. Bytes 9 and 10 are set to 0 before each read, so a
+        ' reply that does not come shows as no firmware ("**"), not as an earlier reply's bytes.
         On Error Resume Next
         If csw.Checked = True Then
             Me.txtADDR.Text = UCase(Me.txtADDR.Text)
@@ -461,6 +461,8 @@ errorhandler:
         Wait()
         Wait()
         Wait()
+        rcvBuf(9) = 0
+        rcvBuf(10) = 0
         ReadReply(13)
         ' Reply bytes 9 and 10 are stored inverted: for example, &HFB gives 4. A reply byte of 0
         ' gives 255.
@@ -494,6 +496,8 @@ errorhandler:
         Wait()
         Wait()
         Wait()
+        rcvBuf(9) = 0
+        rcvBuf(10) = 0
         ReadReply(13)
         input(1) = &HFF - rcvBuf(9)
         input(2) = &HFF - rcvBuf(10)

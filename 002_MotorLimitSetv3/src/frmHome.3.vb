@@ -129,13 +129,14 @@ Partial Friend Class frmHome
     ''' <summary>
     ''' Reads a whole reply of count bytes into rcvBuf from index 0. Read may return fewer bytes
     ''' than asked, so it reads again for the rest; a reply that stops short raises a
-    ''' TimeoutException after ReadTimeout.
+    ''' TimeoutException after ReadTimeout. Read returns 0 once the line has hung up, which ends it.
     ''' </summary>
     Sub ReadReply(ByVal count As Integer)
-        Dim got As Integer = 0
-        Do While got < count
-            got = got + SerialPort1.Read(rcvBuf, got, count - got)
-        Loop
+        Dim got, n As Integer
+        Do
+            n = SerialPort1.Read(rcvBuf, got, count - got)
+            got = got + n
+        Loop While got < count And n > 0
     End Sub
 
     ''' <summary>
@@ -323,11 +324,10 @@ ERROR1:
 
         cs = Hex(dat)
 
-        ' Only three-digit results are padded. With one or two digits, Mid returns "" past the end
-        ' and the later intIPa entries keep earlier values.
-        If Len(cs) = 3 Then
+        ' Results of one to three digits are padded to four, so each intIPa entry gets a digit.
+        Do While Len(cs) < 4
             cs = "0" & cs
-        End If
+        Loop
 
         intCount = 1
         Dim data As String

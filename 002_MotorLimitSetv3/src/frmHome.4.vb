@@ -28,8 +28,8 @@ Partial Friend Class frmHome
         rcvBuf(9) = 0
         rcvBuf(10) = 0
         ' From here on, any runtime error is skipped and the next statement runs, including a
-        ' serial timeout or a failed write. No frame failure stops the sequence or shows a
-        ' message.
+        ' serial timeout or a failed write. No frame failure stops the sequence; the end says
+        ' whether one was skipped.
         On Error Resume Next
         ' A blocking read now gives up after 1000 ms.
         SerialPort1.ReadTimeout = (1000)
@@ -167,6 +167,8 @@ Partial Friend Class frmHome
         ' Firmware and keypad type are sent before any button frame, so dah/dam/dal must already
         ' be set above.
         Call Get_FirmWare()
+        ' A firmware reply that does not come is no failed frame, so its error is not kept.
+        Err.Clear()
         Call Wait()
         Call Wait()
         ' The group address is set only when all keypads are targeted. A single switch-addressed
@@ -2855,6 +2857,12 @@ Partial Friend Class frmHome
         ' including entries whose rb option was not checked on this run and so keep earlier
         ' values.
         SerialPort1.Write(d8, 0, 35)
+        ' An error skipped on the way, such as a failed write, means the keypads may not have the
+        ' configuration.
+        If Err.Number <> 0 Then
+            Beep()
+            lblEPu.Text = "ERROR, CONFIGURATION NOT SENT"
+        End If
 
         Me.Cursor = Cursors.WaitCursor
         Me.Cursor = Cursors.Default

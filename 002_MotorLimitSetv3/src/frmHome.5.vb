@@ -7,8 +7,8 @@ Partial Friend Class frmHome
         strc = cbOP1.Text
         t1.Visible = False
         t1.Text = "1"
-        ' lock is shared by all three button 1 handlers, so it reflects only the handler that ran
-        ' last.
+        ' lock is shared by all three button 1 handlers. The hold and release handlers clear it
+        ' only while the press choice is not a lock.
         lock = "no"
         ip1 = "no"
         ' Controls are re-enabled first so that a previous "Group" choice does not leave them
@@ -108,7 +108,7 @@ Partial Friend Class frmHome
         t2.Visible = False
         t2.Text = "1"
         ip2 = "no"
-        lock = "no"
+        If b1cop < &HDB Or b1cop > &HDF Then lock = "no"
         Select Case strc
             Case Is = "On Hold"
                 b1coh = &HFF
@@ -187,7 +187,7 @@ Partial Friend Class frmHome
         t3.Visible = False
         t3.Text = "1"
         ip3 = "no"
-        lock = "no"
+        If b1cop < &HDB Or b1cop > &HDF Then lock = "no"
         Select Case strc
             Case Is = "On Release"
                 b1cor = &HFF
@@ -291,8 +291,8 @@ Partial Friend Class frmHome
         lblCD.Text = ""
         lblEPu.Text = ""
         ' Any run-time error from here on, such as a read timeout, an index outside rcvBuf or a
-        ' CByte value outside 0–255, jumps to ErrHandler. The frame is then never sent and the
-        ' timer is not started.
+        ' CByte value outside 0–255, jumps to ErrHandler. The frame is then never sent, the
+        ' timer is not started and the form says KEYPAD NOT FOUND.
         On Error GoTo ErrHandler
 
         ' Reads give up after 500 ms instead of blocking the form.
@@ -404,8 +404,11 @@ Partial Friend Class frmHome
         Exit Sub
 
 ErrHandler:
+        Beep()
+        Me.Cursor = Cursors.Default
         lblFM.Text = ""
         txtFM.Text = ""
+        lblEPu.Text = "KEYPAD NOT FOUND"
 
     End Sub
     Private Sub cmdCLR_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdCLR.Click

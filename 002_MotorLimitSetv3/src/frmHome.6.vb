@@ -14,10 +14,10 @@ Partial Class frmHome
         ' t7 is hidden and reset to "2" on every change, so a value typed earlier is dropped. Only
         ' cases that need a number show it again.
         t7.Text = "2"
-        ' Both flags are reset before the Select, so "yes" means only the current selection asked
-        ' for it.
+        ' ip5 is reset before the Select, so "yes" means only the current selection asked for it.
+        ' lock2 is kept while the press action is a lock, since a button's locks start there.
         ip5 = "no"
-        lock2 = "no"
+        If b2cop < &HDB Or b2cop > &HDF Then lock2 = "no"
         Select Case strc
             Case "On Hold"
                 b2coh = &HFF
@@ -103,7 +103,7 @@ Partial Class frmHome
         t12.Visible = False
         ' t12 is hidden and reset to "3" on every change, the same way t7 is for switch 2.
         t12.Text = "3"
-        lock3 = "no"
+        If b3cop < &HDB Or b3cop > &HDF Then lock3 = "no"
         ip8 = "no"
         Select Case strc
             ' These text-to-code pairs match those for cbOH2 and cbOP3, so any change must be made

@@ -9,8 +9,8 @@ Partial Class frmHome
     Private Sub cbOP4_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbOP4.SelectedIndexChanged
         strc = cbOP4.Text
         t16.Visible = False
-        ' lock4 is shared by cbOP4, cbOH4 and cbOR4, and each of them resets it, so it reflects
-        ' only the most recently changed of the three.
+        ' lock4 is shared by cbOP4, cbOH4 and cbOR4. cbOH4 and cbOR4 clear it only while the
+        ' press choice is not a lock.
         lock4 = "no"
         ip10 = "no"
         ' Re-enable what the Group action disables, so picking any other action restores these
@@ -129,7 +129,7 @@ Partial Class frmHome
         ' Every change resets the box to "3", so a value typed for an earlier action is not
         ' carried into the new one.
         t13.Text = "3"
-        lock3 = "no"
+        If b3cop < &HDB Or b3cop > &HDF Then lock3 = "no"
         ip9 = "no"
 
         Select Case strc
@@ -213,7 +213,7 @@ Partial Class frmHome
         t17.Visible = False
         ' Every change resets the box to "4", so an old value is not reused by the new action.
         t17.Text = "4"
-        lock4 = "no"
+        If b4cop < &HDB Or b4cop > &HDF Then lock4 = "no"
         ip11 = "no"
 
         Select Case strc
@@ -297,7 +297,7 @@ Partial Class frmHome
         strc = cbOR4.Text
         t18.Visible = False
         t18.Text = "4"
-        lock4 = "no"
+        If b4cop < &HDB Or b4cop > &HDF Then lock4 = "no"
         ip12 = "no"
 
         Select Case strc

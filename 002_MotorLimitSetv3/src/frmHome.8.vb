@@ -17,9 +17,9 @@ Partial Friend Class frmHome
         ' A value left over from the previous action is not carried over.
         t22.Visible = False
         t22.Text = "5"
-        ' This clears the lock flag shared with the release list, even when the release action is
-        ' a lock.
-        lock5 = "no"
+        ' The lock flag shared with the press and release lists is kept while the press action is
+        ' a lock, since a button's locks start there.
+        If b5cop < &HDB Or b5cop > &HDF Then lock5 = "no"
         ip14 = "no"
         Select Case strc
             Case "On Hold"
@@ -105,7 +105,7 @@ Partial Friend Class frmHome
         strc = cbOR5.Text
         t23.Visible = False
         t23.Text = "5"
-        lock5 = "no"
+        If b5cop < &HDB Or b5cop > &HDF Then lock5 = "no"
         ip15 = "no"
         Select Case strc
             Case "On Release"
@@ -328,7 +328,7 @@ Partial Friend Class frmHome
         strc = cbOH6.Text
         t27.Visible = False
         t27.Text = "6"
-        lock6 = "no"
+        If b6cop < &HDB Or b6cop > &HDF Then lock6 = "no"
         ip17 = "no"
         Select Case strc
             Case "On Hold"
@@ -405,7 +405,7 @@ Partial Friend Class frmHome
         strc = cbOR6.Text
         t28.Visible = False
         t28.Text = "6"
-        lock6 = "no"
+        If b6cop < &HDB Or b6cop > &HDF Then lock6 = "no"
         ip18 = "no"
         Select Case strc
             Case "On Release"

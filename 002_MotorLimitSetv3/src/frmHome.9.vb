@@ -101,8 +101,8 @@ Partial Class frmHome
         ' The hold and release value fields are reset to "7" on every change, which discards a
         ' value typed for the previous choice. t31 is not reset in the press handler.
         t32.Text = "7"
-        ' Clearing lock7 here also drops a lock flag set by the press or release combo.
-        lock7 = "no"
+        ' lock7 is kept while the press choice is a lock, since a button's locks start there.
+        If b7cop < &HDB Or b7cop > &HDF Then lock7 = "no"
         ip20 = "no"
         Select Case strc
             Case "On Hold"
@@ -184,7 +184,7 @@ Partial Class frmHome
         strc = cbOR7.Text
         t33.Visible = False
         t33.Text = "7"
-        lock7 = "no"
+        If b7cop < &HDB Or b7cop > &HDF Then lock7 = "no"
         ip21 = "no"
         Select Case strc
             Case "On Release"
@@ -430,7 +430,7 @@ Partial Class frmHome
         ' Reset to "8" on every change, matching t32 and t33 for switch 7. t36 in the press
         ' handler is not reset.
         t37.Text = "8"
-        lock8 = "no"
+        If b8cop < &HDB Or b8cop > &HDF Then lock8 = "no"
         ip23 = "no"
         Select Case strc
             Case "On Hold"

@@ -15,13 +15,11 @@
     Public WithEvents mnuCom As Microsoft.VisualBasic.Compatibility.VB6.ToolStripMenuItemArray
 
     ''' <summary>
-    ''' GetTickCount gives Environment.TickCount, the milliseconds since the system started, as a
-    ''' signed Integer. After about 24.8 days of uptime it reads negative, and after about 49.7
-    ''' days it wraps back to zero. A delay measured as "now minus start" can therefore come out
-    ''' wrong across either point.
+    ''' GetTickCount gives the milliseconds of the system's monotonic clock as a Long, so a delay
+    ''' added to it cannot overflow and it does not wrap with the uptime.
     ''' </summary>
-    Private Function GetTickCount() As Integer
-        Return Environment.TickCount
+    Private Function GetTickCount() As Long
+        Return Stopwatch.GetTimestamp() \ (Stopwatch.Frequency \ 1000)
     End Function
 
     ''' <summary>

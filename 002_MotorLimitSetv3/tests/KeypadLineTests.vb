@@ -81,8 +81,8 @@ Public Class KeypadLineTests
         If line IsNot Nothing Then StopLine()
     End Sub
 
-    ' A move, Go to IP #, Go to %, a Jog value, a lock with priority, the four targets and a
-    ' Sequence, spread over the eight buttons.
+    ' A move, Go to IP #, Go to %, a Jog value, a pulse count, locks with priority (button 7's
+    ' hold changed after its press), the four targets and a Sequence, spread over the eight buttons.
     Private Sub SetMixedConfiguration()
         form.cbOP1.SelectedIndex = 1
         form.cbOH1.SelectedIndex = 3
@@ -102,6 +102,12 @@ Public Class KeypadLineTests
         form.c6.Checked = True
         form.rb27.Checked = True
         form.txtPP.Text = "ABCDEF"
+        form.cbOR2.SelectedItem = "Go to Pulse #"
+        form.t8.Text = "65300"
+        form.cbOH7.SelectedItem = "Up"
+        form.cbOP7.SelectedItem = "Lock @ Up"
+        form.t34.Text = "2"
+        form.cbOH7.SelectedItem = "On Hold"
     End Sub
 
     Private Sub AssertMixedConfiguration()
@@ -124,6 +130,9 @@ Public Class KeypadLineTests
         Assert.AreEqual("ABCDEF", form.txtPP.Text)
         Assert.IsTrue(form.rb29.Checked)
         Assert.AreEqual(0, form.cbOP8.SelectedIndex)
+        Assert.AreEqual("65300", form.t8.Text)
+        Assert.AreEqual("Lock @ Up", form.cbOP7.Text)
+        Assert.AreEqual("2", form.t34.Text)
     End Sub
 
     <Test>
@@ -193,6 +202,10 @@ Public Class KeypadLineTests
         GetConfig()
         Assert.AreEqual(0, form.cbOP1.SelectedIndex)
         Assert.AreEqual(0, form.cbOP2.SelectedIndex)
+
+        StopLine()
+        form.cmdSET.PerformClick()
+        Assert.AreEqual("ERROR, CONFIGURATION NOT SENT", form.lblEPu.Text)
     End Sub
 
     <Test>
@@ -225,6 +238,12 @@ Public Class KeypadLineTests
         form.cmdCONNECT.PerformClick()
         GetConfig()
         Assert.AreEqual("KEYPAD NOT FOUND", form.lblEPu.Text)
+
+        form.csw.Checked = True
+        form.txtADDR.Text = "12345"
+        GetConfig()
+        Assert.AreEqual("KEYPAD NOT FOUND", form.lblEPu.Text)
+        Assert.AreEqual(Cursors.Default, form.Cursor)
     End Sub
 
     <Test>
