@@ -1,5 +1,4 @@
 Partial Class frmHome
-    Inherits System.Windows.Forms.Form
 
     Friend WithEvents RBILT3 As System.Windows.Forms.RadioButton
     Friend WithEvents RBILT2 As System.Windows.Forms.RadioButton

@@ -1,12 +1,7 @@
 Option Strict Off
 Option Explicit On
-Imports VB = Microsoft.VisualBasic
-Imports System.Drawing
-Imports System.Drawing.Color
-Imports System.IO.Ports
 
 Partial Friend Class frmHome
-    Inherits System.Windows.Forms.Form
 
     ''' <summary>
     ''' Sets the form up on load. It resets sga, fills the 24 action lists (press, hold and release

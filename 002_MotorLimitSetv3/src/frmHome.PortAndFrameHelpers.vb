@@ -1,10 +1,4 @@
-Imports System.Net.Sockets
-Imports System.Text.RegularExpressions
-Imports System.IO.Ports
-
-
 Partial Friend Class frmHome
-    Inherits System.Windows.Forms.Form
 
     ' Enumerate the available serial ports
     Private Function ValidatePort() As Boolean

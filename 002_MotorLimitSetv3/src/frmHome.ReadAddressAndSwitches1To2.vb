@@ -1,17 +1,6 @@
 Option Explicit On
 
-Imports System
-Imports System.IO.Ports
-Imports Microsoft.VisualBasic
-
-Imports System.Threading
-
 Partial Friend Class frmHome
-    Inherits System.Windows.Forms.Form
-
-#Region "Declare"
-
-#End Region
 
 #Region "Motor All Address"
 

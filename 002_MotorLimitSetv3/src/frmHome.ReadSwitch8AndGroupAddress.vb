@@ -1,11 +1,6 @@
 Option Explicit On
 
 Partial Friend Class frmHome
-    Inherits System.Windows.Forms.Form
-
-#Region " Windows Form Designer generated code "
-
-#End Region
 
     Private Sub tmrPB8_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tmrPB8.Tick
 

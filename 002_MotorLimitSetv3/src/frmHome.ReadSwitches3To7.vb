@@ -1,5 +1,4 @@
 Partial Friend Class frmHome
-    Inherits Form
 
     ''' <summary>
     ''' Fills button 3's controls from the reply in rcvBuf, one step in a timer chain that runs

@@ -1,5 +1,4 @@
 Partial Friend Class frmHome
-    Inherits System.Windows.Forms.Form
 
     ''' <summary>
     ''' This handler builds and sends nine frames in order: one 33-byte frame for each of buttons

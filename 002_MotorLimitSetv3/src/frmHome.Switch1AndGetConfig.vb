@@ -1,6 +1,4 @@
-Imports System.IO.Ports
 Partial Friend Class frmHome
-    Inherits System.Windows.Forms.Form
 
     Private Sub cbOP1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbOP1.SelectedIndexChanged
 

@@ -1,5 +1,4 @@
 Partial Class frmHome
-    Inherits System.Windows.Forms.Form
 
     Friend WithEvents portsCB As System.Windows.Forms.ComboBox
     Friend WithEvents cbOP1 As System.Windows.Forms.ComboBox

@@ -1,11 +1,4 @@
-Imports System.Drawing
-Imports System.IO.Directory
-Imports System.IO.File
-Imports Microsoft.VisualBasic
-Imports System.Runtime.InteropServices
-Imports System
 Partial Class frmHome
-    Inherits System.Windows.Forms.Form
 
     Private Sub cbOH2_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbOH2.SelectedIndexChanged
 

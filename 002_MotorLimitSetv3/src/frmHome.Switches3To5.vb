@@ -1,5 +1,4 @@
 Partial Class frmHome
-    Inherits System.Windows.Forms.Form
 
 #Region "Switch 3"
     ''' <summary>

@@ -2,10 +2,6 @@ Option Strict Off
 Option Explicit On
 
 Partial Friend Class frmHome
-    Inherits System.Windows.Forms.Form
-
-#Region "Windows Form Designer generated code "
-#End Region
 
     ''' <summary>
     ''' Maps the hold action of switch 5 to its code in b5coh and shows only the value fields that
@@ -199,7 +195,6 @@ Partial Friend Class frmHome
     ''' recomputes its code and calls PV.
     ''' </summary>
     Private Sub c6_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles c6.CheckedChanged
-        Dim Colour As System.Drawing.Color
         If c6.CheckState = System.Windows.Forms.CheckState.Checked Then
             frm6.Text = "Switch, DC 6 is SEQUENCE"
             frm6.ForeColor = System.Drawing.Color.DarkViolet

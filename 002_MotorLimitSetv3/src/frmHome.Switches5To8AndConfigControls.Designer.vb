@@ -1,5 +1,4 @@
 Partial Friend Class frmHome
-    Inherits System.Windows.Forms.Form
 
     Public WithEvents t21 As System.Windows.Forms.TextBox
     Friend WithEvents cbOR5 As System.Windows.Forms.ComboBox

@@ -1,6 +1,4 @@
 Partial Class frmHome
-    Inherits System.Windows.Forms.Form
-
 
     ''' <summary>
     ''' Maps the switch 7 press choice to its command code. It shows t31 when the choice takes a

@@ -1,8 +1,4 @@
-Imports System.Threading
-Imports VB = Microsoft.VisualBasic
-Imports Microsoft.Win32
 Partial Friend Class frmHome
-    Inherits Form
 
     ''' <summary>
     ''' The value box is hidden and reset to the button number before the Select, so switching to an
