@@ -50,11 +50,11 @@ Partial Friend Class frmHome
             intCount = intCount + 1
         Loop While intCount <= 4
 
-        Dim ii
+        Dim ii As Integer
         Dim cks As String
 
         For ii = 1 To Len(cs)
-            cks = (b(CInt(ii)))
+            cks = b(ii)
 
             If cks = "0" Then
                 intCK(ii) = 0
@@ -112,12 +112,9 @@ Partial Friend Class frmHome
     ''' input meanwhile.
     ''' </summary>
     Sub Wait()
-        Dim Start As Object
-        Start = GetTickCount() + 125   'Store the number of milliseconds elapsed since Windows was started
-        Dim stop_Renamed As Object
+        Dim Finish As Long = GetTickCount() + 125
         Do
-            stop_Renamed = GetTickCount()
-        Loop While stop_Renamed <= Start   'Escape when it's time
+        Loop While GetTickCount() <= Finish   'Escape when it's time
     End Sub
 
     ''' <summary>
@@ -285,8 +282,7 @@ ERROR1:
             Dim z As Short
             Beep()
             z = MsgBox("*** WARNING ***, THIS WILL CHANGE ADDRESS OF ALL KEYPADS ON THE NETWORK, CANCEL TO QUIT", MsgBoxStyle.OkCancel + MsgBoxStyle.Question, "ADDRESS CHNAGE!!")
-            ' MsgBox returns 2 when Cancel is pressed.
-            If z = 2 Then
+            If z = vbCancel Then
                 Exit Sub
             End If
         End If

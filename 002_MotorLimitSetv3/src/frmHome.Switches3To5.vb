@@ -1,6 +1,6 @@
 Partial Class frmHome
 
-#Region "Switch 3"
+#Region "Switch 4 Press"
     ''' <summary>
     ''' Maps the press action chosen for switch 4 to b4cop and shows only the input boxes that
     ''' action needs.
@@ -117,7 +117,7 @@ Partial Class frmHome
 
 #End Region
 
-#Region "Switch 9"
+#Region "Switch 3 Release"
     ''' <summary>
     ''' Maps the release action for switch 3 to b3cor. Unlike the press handlers, it has no Group
     ''' entry and enables nothing.
@@ -206,7 +206,7 @@ Partial Class frmHome
 
 #End Region
 
-#Region "Switch 10"
+#Region "Switch 4 Hold"
     Private Sub cbOH4_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbOH4.SelectedIndexChanged
         strc = cbOH4.Text
         t17.Visible = False
@@ -291,7 +291,7 @@ Partial Class frmHome
 
 #End Region
 
-#Region "Switch 11"
+#Region "Switch 4 Release"
     Private Sub cbOR4_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbOR4.SelectedIndexChanged
         strc = cbOR4.Text
         t18.Visible = False
@@ -374,7 +374,7 @@ Partial Class frmHome
 
 #End Region
 
-#Region "Switch 12"
+#Region "Switch 4 Address"
     ''' <summary>
     ''' rb16 and rb14 both set t20 from their own Checked state, so when both fire, the handler that
     ''' runs last decides whether t20 shows.
@@ -397,7 +397,7 @@ Partial Class frmHome
 
 #End Region
 
-#Region "Switch 13"
+#Region "Switch 5 Press"
 
     ''' <summary>
     ''' Same mapping as cbOP4 for switch 5. Group here forces rb18 and disables rb17, rb19, rb20 and

@@ -4,10 +4,6 @@
     'Required by the Windows Form Designer
     Private components As System.ComponentModel.IContainer
     Public ToolTip1 As System.Windows.Forms.ToolTip
-    ''' <summary>
-    ''' SerialPort raises DataReceived on a worker thread, not the UI thread. Any handler on this
-    ''' port must go through Invoke or BeginInvoke before it touches a control on this form.
-    ''' </summary>
     Friend WithEvents SerialPort1 As System.IO.Ports.SerialPort
     Public WithEvents MainMenu1 As System.Windows.Forms.MenuStrip
     Public WithEvents lblCD As System.Windows.Forms.Label
@@ -22,17 +18,8 @@
         Return Stopwatch.GetTimestamp() \ (Stopwatch.Frequency \ 1000)
     End Function
 
-    ''' <summary>
-    ''' StreamWriter buffers its output, so text reaches the file only after Flush, Close or
-    ''' Dispose.
-    ''' </summary>
     Dim OSW As System.IO.StreamWriter
     Dim OSR As System.IO.StreamReader
-    ''' <summary>
-    ''' Short holds only -32768 to 32767. With VB's default overflow checking, storing a larger
-    ''' result throws OverflowException instead of wrapping. The same limit applies to every Short
-    ''' field below.
-    ''' </summary>
     Public intCount As Short
 
     Public j As Integer
@@ -45,17 +32,10 @@
 
     Dim blnConnected As Boolean
 
-    ''' <summary>
-    ''' b, aa and intIPa each hold 7 elements (0 to 6), and c holds 3 (0 to 2), because the number
-    ''' is the upper bound, not the count.
-    ''' </summary>
     Dim b(6) As String
     Dim aa(6) As String
     Dim c(2) As Short
 
-    ''' <summary>
-    ''' intCK has 5 elements and input has 5 elements, both indexed 0 to 4.
-    ''' </summary>
     Dim intCK(4) As Short
     Dim cs As String
 
@@ -66,10 +46,6 @@
     Dim mult As Short
 
     Dim myPort As Array
-    ''' <summary>
-    ''' VB array bounds are inclusive, so rcvBuf has 36 bytes, indexed 0 to 35. A reply longer than
-    ''' that cannot be stored whole, and writing index 36 throws IndexOutOfRangeException.
-    ''' </summary>
     Dim rcvBuf(35) As Byte
     Dim i As Integer
 
@@ -173,9 +149,6 @@
     Dim ipAH As String
     Dim ipAR As String
 
-    ''' <summary>
-    ''' sga has 26 elements, indexed 0 to 25.
-    ''' </summary>
     Dim sga(25) As Short
     Dim ci As Short
     Dim answer As String
@@ -186,10 +159,6 @@
     Dim ipoff As Integer
     Dim whoops As String
 
-    ''' <summary>
-    ''' InitializeComponent creates every control declared above, so no field of this form may be
-    ''' used before it has run.
-    ''' </summary>
     <System.Diagnostics.DebuggerNonUserCode()> Public Sub New()
         MyBase.New()
         'This call is required by the Windows Form Designer.
@@ -198,11 +167,7 @@
 
     'Form overrides dispose to clean up the component list.
     <System.Diagnostics.DebuggerNonUserCode()> Protected Overloads Overrides Sub Dispose(ByVal Disposing As Boolean)
-        ' Disposing is True only for an explicit Dispose call. From the finalizer, the managed
-        ' components may already be gone and must not be touched.
         If Disposing Then
-            ' components can be Nothing when the designer created no components that need it, so
-            ' it is checked before Dispose.
             If Not components Is Nothing Then
                 components.Dispose()
             End If
